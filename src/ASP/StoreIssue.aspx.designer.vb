@@ -9,6 +9,7 @@ Namespace ASP
 
     Public Class pharmacystore_storeissue_aspx
         Inherits Global.PharmacyStore_StoreIssue
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
 

@@ -33,6 +33,25 @@
             margin-top: 6.5%;
         }
         </style>
+    <%--Search script--%>
+    <script type="text/javascript">
+        function GetSearchUrl(ControlID, sCurWord) {
+            var RequestUrl = "";
+            switch (ControlID) {
+                case "txtitems":
+                    RequestUrl = "../OP/OPAjaxRequest.aspx?ReqType=OP_RPItem&MhCode=" + '<%=Session("HoCode")%>' + "&searchval=" + escape(sCurWord);
+                             break;
+                         case "txtCustomer":
+                             RequestUrl = "../OP/OPAjaxRequest.aspx?ReqType=OP_RPCustomer&MhCode=" + '<%=Session("HoCode")%>' + "&searchval=" + escape(sCurWord);
+                    break;
+            }
+            return RequestUrl;
+        }
+
+        var StoreHoCode = '<%=Session("HoCode")%>';
+        var OutletHoCode = '<%=Session("HoCode")%>';
+        var StoreCounter = '<%=Session("StoreCounter")%>';
+    </script>
     <script type="text/javascript">
         var TaxSettings = []; var DefExpdays = 0; var StudyServiceCode = "";
         var BarChar = 0;
@@ -159,25 +178,6 @@
                 return true;
         }
        
-    </script>
-    <%--Search script--%>
-    <script type="text/javascript">
-        function GetSearchUrl(ControlID, sCurWord) {
-            var RequestUrl = "";
-            switch (ControlID) {
-                case "txtitems":
-                    RequestUrl = "../OP/OPAjaxRequest.aspx?ReqType=OP_RPItem&MhCode=" + '<%=Session("HoCode")%>' + "&searchval=" + escape(sCurWord);
-                             break;
-                         case "txtCustomer":
-                             RequestUrl = "../OP/OPAjaxRequest.aspx?ReqType=OP_RPCustomer&MhCode=" + '<%=Session("HoCode")%>' + "&searchval=" + escape(sCurWord);
-                    break;
-            }
-            return RequestUrl;
-        }
-
-        var StoreHoCode = '<%=Session("HoCode")%>';
-        var OutletHoCode = '<%=Session("HoCode")%>';
-        var StoreCounter = '<%=Session("StoreCounter")%>';
     </script>
 </head>
 <body>
