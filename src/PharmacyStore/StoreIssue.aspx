@@ -96,6 +96,19 @@
                 }
 
             });
+
+            $("#txtreqno").bind("keydown", function (event) {
+                var keycode = (event.keyCode ? event.keyCode : event.which);
+                if (keycode == 13) { // Enter searches the requisition
+                    $("#btnsearch").click();
+                    return false;
+                }
+            });
+
+            $("#btnshow").bind("click", function () { // Show views the saved issue in Issue #
+                document.getElementById("hdnsislno").value = document.getElementById("txtissueno").value;
+                $("#btnView").click();
+            });
         }
 
 
@@ -153,6 +166,27 @@
             this.setDate(this.getDate() + parseInt(d));
             return this;
         };
+
+        // Shows a warning or message in the page's message area.
+        function ShowError(title, message) {
+            var divMessage = document.getElementById("divMessage");
+            divMessage.innerHTML = title + ": " + message;
+            divMessage.style.display = "block";
+        }
+
+        function ValidationWindow(message, title) {
+            ShowError(title, message);
+        }
+
+        // After a saved issue is shown: the issue date box picks its date from a calendar.
+        function dateload() {
+            $("#txtissudate").datepicker({ dateFormat: "dd/mm/yy" });
+        }
+
+        // A date as the server writes it, dd/MM/yyyy.
+        function ToServerDate(date) {
+            return ("0" + date.getDate()).slice(-2) + "/" + ("0" + (date.getMonth() + 1)).slice(-2) + "/" + date.getFullYear();
+        }
 
         function IsExpDate(txtbox) {
 
