@@ -272,10 +272,10 @@ Partial Class PharmacyStore_StoreIssue
                 If dtqoh.Rows.Count > 0 Then
                     For intq As Integer = 0 To dtqoh.Rows.Count - 1
 
-                        ' Ends the split after a batch has covered the rest. The assignment to
-                        ' issqty after a full cover makes this test match on the next pass. An
-                        ' entry of 0 matches at once, so no batch rows are built.
-                        If total = Convert.ToDecimal(issqty) Then
+                        ' issqty holds what is still to cover, so the split ends once it is 0,
+                        ' after a batch has covered the rest. An entry of 0 matches at once, so
+                        ' no batch rows are built.
+                        If Convert.ToDecimal(issqty) = 0 Then
                             Exit For
                         End If
                         dr = dtnew.NewRow()
@@ -318,9 +318,9 @@ Partial Class PharmacyStore_StoreIssue
                             End If
 
                             ' For example, entering 15 against batches of 10 and 8 takes 10 and
-                            ' then 5. After the 5, total and issqty are both 15, so the next pass
+                            ' then 5. After the 5 nothing is left to cover, so the next pass
                             ' exits before a third batch.
-                            issqty = total
+                            issqty = 0
                         Else
                             dr(7) = FormatNumber(dtqoh.Rows(intq)("ITN_QTY").ToString, decimalCount)
                             total = total + Convert.ToDecimal(dtqoh.Rows(intq)("ITN_QTY").ToString)
@@ -534,6 +534,7 @@ Partial Class PharmacyStore_StoreIssue
             lblissueno.InnerText = dt.Rows(0).Item("SI_NO").ToString
             lblissuedate.InnerText = dt.Rows(0).Item("SID_DATE").ToString
             lbloutlet.InnerText = dt.Rows(0).Item("OUC_DESC").ToString
+            lbloutlet.Visible = True
             txtreqno.Value = dt.Rows(0).Item("SR_NO").ToString
             txtreqdate.Value = dt.Rows(0).Item("SRD_DATE").ToString
             ' The saved amount is shown with 2 decimals, not the hospital decimal count.

@@ -56,11 +56,17 @@ Public Class PageSession
         ReadDelta(Send(request))
     End Sub
 
-    ''' <summary>The value of the named input field (hidden or text) or the text of the element with that id.</summary>
+    ''' <summary>Types a quantity into a grid row's Iss Qty box and leaves it, which posts back.</summary>
+    Public Sub EnterQuantity(ByVal row As Integer, ByVal quantity As String)
+        Dim box As String = Regex.Matches(Html, "name=""(gvStoreitem\$ctl\d+\$txtrefundqty)""")(row).Groups(1).Value
+        PostBack(box, (box, quantity))
+    End Sub
+
+    ''' <summary>The value of the input field with that id, or the text of the element with that id.</summary>
     Public Function Value(ByVal id As String) As String
-        Dim field As String = Nothing
-        If Fields.TryGetValue(id, field) Then
-            Return field
+        Dim input As Match = Regex.Match(Html, "<input[^>]* id=""" & id & """[^>]*>")
+        If input.Success Then
+            Return Attribute(input.Value, "value")
         End If
         Dim element As Match = Regex.Match(Html, "<(\w+)[^>]* id=""" & id & """[^>]*>(.*?)</\1>", RegexOptions.Singleline)
         Return WebUtility.HtmlDecode(element.Groups(2).Value).Trim()
