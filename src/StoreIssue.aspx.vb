@@ -97,8 +97,10 @@ Partial Class PharmacyStore_StoreIssue
     Protected Sub btnsearch_ServerClick(sender As Object, e As EventArgs) Handles btnsearch.ServerClick
         Dim dt As DataTable
         Dim reqfull As String
-        ' Turns Save back on, because viewing a saved issue turns it off.
+        ' Turns Save back on and clears the viewed issue, because viewing a saved issue turns Save
+        ' off and disables the quantity cells.
         btSave.Enabled = True
+        hdnsislno.Value = ""
         dt = PharmacyStoreBLL.getstorereqno(txtreqno.Value, Session("StoreCounter"), "")
         If dt.Rows.Count > 0 Then
             hdnsrslno.Value = dt.Rows(0).Item("src_slno").ToString
@@ -250,7 +252,11 @@ Partial Class PharmacyStore_StoreIssue
         ' Quantity per box is strip times pack. For example, 10 per strip and 5 strips give 50.
         spqtbox.InnerText = Convert.ToDecimal(strip.Value) * Convert.ToDecimal(packing.Value)
 
-        If balanceqty < (Convert.ToDecimal(issqty)) Then
+        If Not Decimal.TryParse(issqty, Nothing) Then
+            ' A blank or non-numeric entry goes back to 0.00, so later rebuilds can add it up.
+            genfunc.RunScript(Me, "ShowError('Warning', 'Invalid Issue Qty');", False)
+            txtqty.Text = "0.00"
+        ElseIf balanceqty < (Convert.ToDecimal(issqty)) Then
             genfunc.RunScript(Me, "ShowError('Warning', 'Issu Qty is greater than balance Qty');", False)
         ElseIf (CDbl(reqqty) < Convert.ToDecimal(issqty)) Then
             genfunc.RunScript(Me, "ShowError('Warning', 'Issu Qty is greater than Requested Qty');", False)
@@ -308,7 +314,8 @@ Partial Class PharmacyStore_StoreIssue
                         ' A blank batch quantity counts as 0. When the batch can cover what is
                         ' left, the remainder is taken from it. Otherwise the whole batch is taken
                         ' and the remainder is reduced.
-                        If Convert.ToDecimal(issqty) <= Convert.ToDecimal(IIf(dtqoh.Rows(intq)("ITN_QTY").ToString <> "", dtqoh.Rows(intq)("ITN_QTY").ToString, "0")) Then
+                        Dim batchqty As String = IIf(dtqoh.Rows(intq)("ITN_QTY").ToString <> "", dtqoh.Rows(intq)("ITN_QTY").ToString, "0")
+                        If Convert.ToDecimal(issqty) <= Convert.ToDecimal(batchqty) Then
                             dr(7) = FormatNumber(issqty, decimalCount)
                             total = total + Convert.ToDecimal(issqty)
                             If hdnratetype.Value = "M" Then
@@ -322,15 +329,15 @@ Partial Class PharmacyStore_StoreIssue
                             ' exits before a third batch.
                             issqty = 0
                         Else
-                            dr(7) = FormatNumber(dtqoh.Rows(intq)("ITN_QTY").ToString, decimalCount)
-                            total = total + Convert.ToDecimal(dtqoh.Rows(intq)("ITN_QTY").ToString)
-                            issqty = Convert.ToDecimal(issqty) - Convert.ToDecimal(dtqoh.Rows(intq)("ITN_QTY").ToString)
+                            dr(7) = FormatNumber(batchqty, decimalCount)
+                            total = total + Convert.ToDecimal(batchqty)
+                            issqty = Convert.ToDecimal(issqty) - Convert.ToDecimal(batchqty)
                             If hdnratetype.Value = "M" Then
                                 ' The amount is rate times the quantity taken from this batch. For
                                 ' example, 5 at 12.50 adds 62.50.
-                                Stramount = Stramount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_MRP").ToString) * Convert.ToDecimal(dtqoh.Rows(intq)("ITN_QTY").ToString))
+                                Stramount = Stramount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_MRP").ToString) * Convert.ToDecimal(batchqty))
                             Else
-                                Stramount = Stramount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_PRATE").ToString) * Convert.ToDecimal(dtqoh.Rows(intq)("ITN_QTY").ToString))
+                                Stramount = Stramount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_PRATE").ToString) * Convert.ToDecimal(batchqty))
                             End If
 
                         End If
@@ -338,8 +345,8 @@ Partial Class PharmacyStore_StoreIssue
                         dtnew.Rows.Add(dr)
                     Next
                     ' Rebuilds the grid. Rows of other items are copied as they are, with their
-                    ' entered quantities added to the totals. Every grid row carrying the edited
-                    ' item code is replaced by the new batch rows, appended once per such row.
+                    ' entered quantities added to the totals. The grid rows carrying the edited
+                    ' item code are replaced by the new batch rows, added once at the edited row.
                     dtitemIssue = dtnew.Clone
                     For indx As Integer = 0 To gvStoreitem.Rows.Count - 1
                         hdnitc = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitemcode"), HtmlInputHidden)
@@ -446,7 +453,7 @@ Partial Class PharmacyStore_StoreIssue
                                 Stramount = Stramount + (Convert.ToDecimal(gvStoreitem.Rows(indx).Cells(11).Text) * Convert.ToDecimal(qt.Text))
                             End If
 
-                        Else
+                        ElseIf indx = rowwsindex Then
                             Dim findedrows() As DataRow = dtnew.Select
                             For j As Integer = 0 To findedrows.Length - 1
 
@@ -550,8 +557,8 @@ Partial Class PharmacyStore_StoreIssue
             End If
             dt1 = New PharmacyStoreBLL().LoadstoreDetl(hdnsislno.Value)
             If dt1.Rows.Count > 0 Then
-                ' The total issued is taken from the first detail row only.
-                lbltotissue.InnerText = FormatNumber(dt1.Rows(0).Item("issueqty").ToString, 0)
+                ' The total issued is the sum over all detail rows.
+                lbltotissue.InnerText = FormatNumber(dt1.Compute("Sum(issueqty)", ""), 0)
                 For i As Integer = 0 To dt1.Rows.Count - 1
 
                     ' Only the first detail row for each SIC_ITCSLNO is kept. Later rows with the

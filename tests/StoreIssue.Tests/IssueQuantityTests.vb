@@ -35,6 +35,19 @@ Public Class IssueQuantityTests
     End Sub
 
     <Fact>
+    Public Sub EnteringAgainOnASplitItemReplacesItsBatchRowsOnce()
+        Settings()
+        Dim item As String = AddItem((10, 100, 3, 2), (10, 200, 3, 2))
+        Dim page As PageSession = OpenWith(item, 20, 0)
+        page.EnterQuantity(RowOf(page, item), "15")
+
+        page.EnterQuantity(RowOf(page, item) + 1, "12")
+
+        Assert.Equal("B100=10.00 B200=2.00", Batches(page, item))
+        Assert.Equal("12", page.Value("lbltotissue"))
+    End Sub
+
+    <Fact>
     Public Sub ASmallerFirstBatchIsTakenWholeAndTheRestFromTheNext()
         Settings()
         Dim item As String = AddItem((5, 100, 3, 2), (10, 200, 3, 2))
@@ -69,6 +82,10 @@ Public Class IssueQuantityTests
         Assert.Contains("ShowError('Warning', 'Issu Qty is greater than balance Qty');", page.Scripts)
         Assert.Equal("", Batches(page, item).Split("="c)(0))
         Assert.Equal("0", page.Value("lbltotissue"))
+        ' A cleared box: a warning, and the entry goes back to 0.00.
+        page.EnterQuantity(RowOf(page, item), "")
+        Assert.Contains("ShowError('Warning', 'Invalid Issue Qty');", page.Scripts)
+        Assert.Equal("=0.00", Batches(page, item))
 
         ' Less on hand than entered: a warning, and what there is still gets split.
         item = AddItem((5, 100, 3, 2), (3, 200, 3, 2))

@@ -37,6 +37,7 @@ Public Class ViewIssueTests
         Assert.Equal(number, page.Value("txtreqno"))
         Assert.Equal(DateTime.Today.ToString("dd/MM/yyyy"), page.Value("txtreqdate"))
         Assert.Equal("61.50", page.Value("lblamount"))
+        Assert.Equal("17", page.Value("lbltotissue"))
         Assert.Equal("MI-9", page.Value("txtindent"))
         Assert.Equal("Ward nurse", page.Value("txtrecieve"))
         Assert.Equal("Store clerk", page.Value("txtissuedby"))
@@ -45,6 +46,9 @@ Public Class ViewIssueTests
         Assert.Contains("dateload();", page.Scripts)
         Assert.Matches("<input(?=[^>]* id=""btSave"")[^>]* disabled=""disabled""", page.Html)
         Assert.DoesNotContain("Cancelled", page.Html)
+        ' A search after the view lists a requisition for issuing again.
+        page.PostBack("btnsearch", ("txtreqno", AddRequisition({(item, 5, 0)})))
+        Assert.Equal("0", page.GridRows().Single()(8))
 
         Assert.Contains(">Cancelled<", Show(AddIssue("Y", (first, 1))).Html)
     End Sub
