@@ -22,11 +22,11 @@ Partial Class PharmacyStore_StoreIssue
 
         Dim HospitalDto As New HospitalDto
         Dim hospBll As New HospitalBLL
-        Dim CriteriaList As New Criteria
+        Dim criteria As New Criteria
 
         ' If Retrieve returns no rows, HospitalDto is Nothing and the next line throws, so every
         ' request needs a hospital record.
-        HospitalDto = hospBll.Retrieve(CriteriaList).ElementAtOrDefault(0)
+        HospitalDto = hospBll.Retrieve(criteria).ElementAtOrDefault(0)
         decimalCount = Convert.ToDecimal(HospitalDto.HospitalDecimal)
 
         If Not IsPostBack Then
@@ -63,7 +63,7 @@ Partial Class PharmacyStore_StoreIssue
     ''' </summary>
     Private Function GetFinYear() As String
         Dim ZOPDateTime As DateTime
-        Dim ZOPRefundBLL As New OPRefundBLL
+        Dim refundBll As New OPRefundBLL
         Dim month As Integer
         Dim OPFinyear As String = ""
 
@@ -78,7 +78,7 @@ Partial Class PharmacyStore_StoreIssue
         End If
         ZOPDateTime = CurrentDateTime
         ' The comparisons below treat this value as a month number, 1 to 12.
-        month = CType(ZOPRefundBLL.GetHON_FMONTH(), Integer)
+        month = CType(refundBll.GetHON_FMONTH(), Integer)
 
         If (month = 1) Then
             OPFinyear = ZOPDateTime.Year
@@ -136,10 +136,10 @@ Partial Class PharmacyStore_StoreIssue
                     Dim dr As DataRow
                     ' CDate parses the text with the server's current culture. The result is then
                     ' written out as "dd/MM/yyyy" whatever that culture is.
-                    Dim ounit As DateTime = CDate(dt.Rows(0).Item("srd_date").ToString).ToShortDateString
+                    Dim reqdate As DateTime = CDate(dt.Rows(0).Item("srd_date").ToString).ToShortDateString
                     Dim dtnew As DataTable
 
-                    txtreqdate.Value = ounit.ToString("dd/MM/yyyy")
+                    txtreqdate.Value = reqdate.ToString("dd/MM/yyyy")
                     lbloutlet.InnerText = dt.Rows(0).Item("OUC_DESC").ToString
                     lbloutlet.Visible = True
                     hdnoucstock.Value = dt.Rows(0).Item("ouc_stock").ToString
@@ -183,8 +183,8 @@ Partial Class PharmacyStore_StoreIssue
         Dim balanceqty, total As Decimal
         Dim dtitemIssue, dtqoh, dtnew As New DataTable
         Dim dr, drnew As DataRow
-        Dim rowwsindex As Integer
-        Dim Stramount As Decimal
+        Dim rowindex As Integer
+        Dim amount As Decimal
         Dim hdnitc As HtmlInputHidden
 
         ' Totals start at zero, so a rejected entry never leaves old figures on screen.
@@ -221,28 +221,28 @@ Partial Class PharmacyStore_StoreIssue
         ' The sender is the row's quantity TextBox. Its naming container is the GridViewRow being
         ' edited.
         Dim gvr As GridViewRow = DirectCast(txtqty.NamingContainer, GridViewRow)
-        rowwsindex = gvr.RowIndex
+        rowindex = gvr.RowIndex
         Dim issqty As String = txtqty.Text
-        Dim qty, qoh, reqqty, pqoh As String
-        Dim itemcode As String
+        Dim rack, qoh, reqqty, pqoh As String
+        Dim itemdesc As String
         Dim hdnitem As HtmlInputHidden
-        Dim uom As String
+        Dim itemcode As String
         Dim supqty As HtmlInputHidden
         Dim packing As HtmlInputHidden
         Dim strip As HtmlInputHidden
         ' Cell indexes follow the grid's column layout. Cell 8 holds the quantity box and hidden
         ' fields, and cells 10 and 11 hold the two rates. Moving a grid column breaks these reads.
-        itemcode = gvStoreitem.Rows(rowwsindex).Cells(2).Text
-        qoh = gvStoreitem.Rows(rowwsindex).Cells(5).Text
-        pqoh = gvStoreitem.Rows(rowwsindex).Cells(6).Text
-        reqqty = gvStoreitem.Rows(rowwsindex).Cells(7).Text
-        qty = gvStoreitem.Rows(rowwsindex).Cells(9).Text
-        hdnitem = DirectCast(gvStoreitem.Rows(rowwsindex).Cells(8).FindControl("hdnitemcode"), HtmlInputHidden)
-        supqty = DirectCast(gvStoreitem.Rows(rowwsindex).Cells(8).FindControl("hdnsupqty"), HtmlInputHidden)
-        packing = DirectCast(gvStoreitem.Rows(rowwsindex).Cells(8).FindControl("hdnitnpack"), HtmlInputHidden)
-        strip = DirectCast(gvStoreitem.Rows(rowwsindex).Cells(8).FindControl("hdnitnstrip"), HtmlInputHidden)
+        itemdesc = gvStoreitem.Rows(rowindex).Cells(2).Text
+        qoh = gvStoreitem.Rows(rowindex).Cells(5).Text
+        pqoh = gvStoreitem.Rows(rowindex).Cells(6).Text
+        reqqty = gvStoreitem.Rows(rowindex).Cells(7).Text
+        rack = gvStoreitem.Rows(rowindex).Cells(9).Text
+        hdnitem = DirectCast(gvStoreitem.Rows(rowindex).Cells(8).FindControl("hdnitemcode"), HtmlInputHidden)
+        supqty = DirectCast(gvStoreitem.Rows(rowindex).Cells(8).FindControl("hdnsupqty"), HtmlInputHidden)
+        packing = DirectCast(gvStoreitem.Rows(rowindex).Cells(8).FindControl("hdnitnpack"), HtmlInputHidden)
+        strip = DirectCast(gvStoreitem.Rows(rowindex).Cells(8).FindControl("hdnitnstrip"), HtmlInputHidden)
 
-        uom = hdnitem.Value
+        itemcode = hdnitem.Value
         spprevqty.InnerText = supqty.Value
         ' Balance is requested minus already supplied. For example, requested 10 and supplied 4
         ' gives 6, so entering 7 shows the balance warning.
@@ -267,7 +267,7 @@ Partial Class PharmacyStore_StoreIssue
             End If
             ' With zero on hand, the entry is reset to 0.00 and no batch rows are built.
             If (Convert.ToDecimal(qoh) < Convert.ToDecimal(issqty)) AndAlso (Convert.ToDecimal(qoh) = 0) Then
-                Dim ct As TextBox = DirectCast(gvStoreitem.Rows(rowwsindex).Cells(8).FindControl("txtrefundqty"), TextBox)
+                Dim ct As TextBox = DirectCast(gvStoreitem.Rows(rowindex).Cells(8).FindControl("txtrefundqty"), TextBox)
                 ct.Text = "0.00"
             Else
                 'reff date should be less than or equals to exp date
@@ -286,7 +286,7 @@ Partial Class PharmacyStore_StoreIssue
                         End If
                         dr = dtnew.NewRow()
                         dr(0) = dtqoh.Rows(intq)("PDN_BARCODE").ToString
-                        dr(1) = itemcode
+                        dr(1) = itemdesc
                         dr(2) = dtqoh.Rows(intq)("ITC_BATCHNO").ToString
                         dr(3) = CType(dtqoh.Rows(intq)("ITD_EXPDATE").ToString, Date).ToString("dd/MM/yyyy")
                         ' Stock figures are shown with no decimals. Requested quantity and rates
@@ -294,8 +294,8 @@ Partial Class PharmacyStore_StoreIssue
                         dr(4) = FormatNumber(qoh, 0)
                         dr(5) = FormatNumber(pqoh, 0)
                         dr(6) = FormatNumber(reqqty, decimalCount)
-                        dr(8) = uom
-                        dr(9) = qty
+                        dr(8) = itemcode
+                        dr(9) = rack
                         dr(10) = FormatNumber(dtqoh.Rows(intq)("ITN_MRP").ToString, decimalCount)
                         dr(11) = FormatNumber(dtqoh.Rows(intq)("ITN_PRATE").ToString, decimalCount)
                         dr(12) = FormatNumber(IIf(dtqoh.Rows(intq)("ITN_ORIGINALMRP").ToString <> "", dtqoh.Rows(intq)("ITN_ORIGINALMRP").ToString, "0.00"), decimalCount)
@@ -319,9 +319,9 @@ Partial Class PharmacyStore_StoreIssue
                             dr(7) = FormatNumber(issqty, decimalCount)
                             total = total + Convert.ToDecimal(issqty)
                             If hdnratetype.Value = "M" Then
-                                Stramount = Stramount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_MRP").ToString) * (Convert.ToDecimal(issqty)))
+                                amount = amount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_MRP").ToString) * (Convert.ToDecimal(issqty)))
                             Else
-                                Stramount = Stramount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_PRATE").ToString) * (Convert.ToDecimal(issqty)))
+                                amount = amount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_PRATE").ToString) * (Convert.ToDecimal(issqty)))
                             End If
 
                             ' For example, entering 15 against batches of 10 and 8 takes 10 and
@@ -335,9 +335,9 @@ Partial Class PharmacyStore_StoreIssue
                             If hdnratetype.Value = "M" Then
                                 ' The amount is rate times the quantity taken from this batch. For
                                 ' example, 5 at 12.50 adds 62.50.
-                                Stramount = Stramount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_MRP").ToString) * Convert.ToDecimal(batchqty))
+                                amount = amount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_MRP").ToString) * Convert.ToDecimal(batchqty))
                             Else
-                                Stramount = Stramount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_PRATE").ToString) * Convert.ToDecimal(batchqty))
+                                amount = amount + (Convert.ToDecimal(dtqoh.Rows(intq)("ITN_PRATE").ToString) * Convert.ToDecimal(batchqty))
                             End If
 
                         End If
@@ -352,7 +352,7 @@ Partial Class PharmacyStore_StoreIssue
                         hdnitc = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitemcode"), HtmlInputHidden)
                         ' When the split produced no rows, rows of the edited item add nothing.
                         ' With an entry of 0, those rows drop out of the rebuilt grid.
-                        If dtnew.Rows.Count = 0 And Not uom = hdnitc.Value Then
+                        If dtnew.Rows.Count = 0 And Not itemcode = hdnitc.Value Then
 
                             drnew = dtitemIssue.NewRow()
                             ' GridView renders an empty cell as "&nbsp;". This turns it back into
@@ -373,7 +373,7 @@ Partial Class PharmacyStore_StoreIssue
                             drnew(12) = gvStoreitem.Rows(indx).Cells(12).Text
                             supqty = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnsupqty"), HtmlInputHidden)
                             drnew(13) = supqty.Value
-                            Dim doctype, docdt, docno, itnstrip, itnpack, treluse As HtmlInputHidden
+                            Dim doctype, docdt, docno, itnstrip, itnpack, txcode As HtmlInputHidden
                             Dim slno, itcpurtype, itcmrptype, sucode As HtmlInputHidden
                             doctype = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdndoctype"), HtmlInputHidden)
                             docdt = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdndocdt"), HtmlInputHidden)
@@ -382,7 +382,7 @@ Partial Class PharmacyStore_StoreIssue
                             docno = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitcdocno"), HtmlInputHidden)
                             sucode = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnsucode"), HtmlInputHidden)
                             itnpack = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitnpack"), HtmlInputHidden)
-                            treluse = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdntxcode"), HtmlInputHidden)
+                            txcode = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdntxcode"), HtmlInputHidden)
                             itcpurtype = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitcpurtype"), HtmlInputHidden)
                             itcmrptype = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitcmrptype"), HtmlInputHidden)
                             drnew(14) = doctype.Value
@@ -392,7 +392,7 @@ Partial Class PharmacyStore_StoreIssue
                             drnew(18) = docno.Value
                             drnew(19) = sucode.Value
                             drnew(20) = itnpack.Value
-                            drnew(21) = treluse.Value
+                            drnew(21) = txcode.Value
                             drnew(22) = itcpurtype.Value
                             drnew(23) = itcmrptype.Value
                             dtitemIssue.Rows.Add(drnew)
@@ -400,12 +400,12 @@ Partial Class PharmacyStore_StoreIssue
                             ' "M") or cell 11 to the running totals.
                             total = total + Convert.ToDecimal(qt.Text)
                             If hdnratetype.Value = "M" Then
-                                Stramount = Stramount + (Convert.ToDecimal(gvStoreitem.Rows(indx).Cells(10).Text) * (Convert.ToDecimal(qt.Text)))
+                                amount = amount + (Convert.ToDecimal(gvStoreitem.Rows(indx).Cells(10).Text) * (Convert.ToDecimal(qt.Text)))
                             Else
-                                Stramount = Stramount + (Convert.ToDecimal(gvStoreitem.Rows(indx).Cells(11).Text) * Convert.ToDecimal(qt.Text))
+                                amount = amount + (Convert.ToDecimal(gvStoreitem.Rows(indx).Cells(11).Text) * Convert.ToDecimal(qt.Text))
                             End If
 
-                        ElseIf Not (indx = rowwsindex) And Not uom = hdnitc.Value Then
+                        ElseIf Not (indx = rowindex) And Not itemcode = hdnitc.Value Then
                             drnew = dtitemIssue.NewRow()
                             drnew(0) = IIf(gvStoreitem.Rows(indx).Cells(1).Text.Trim = "&nbsp;", "", gvStoreitem.Rows(indx).Cells(1).Text.Trim)
                             drnew(1) = gvStoreitem.Rows(indx).Cells(2).Text
@@ -423,7 +423,7 @@ Partial Class PharmacyStore_StoreIssue
                             drnew(12) = gvStoreitem.Rows(indx).Cells(12).Text
                             supqty = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnsupqty"), HtmlInputHidden)
                             drnew(13) = supqty.Value
-                            Dim doctype, docdt, docno, itnstrip, itnpack, treluse As HtmlInputHidden
+                            Dim doctype, docdt, docno, itnstrip, itnpack, txcode As HtmlInputHidden
                             Dim slno, itcpurtype, itcmrptype, sucode As HtmlInputHidden
                             doctype = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdndoctype"), HtmlInputHidden)
                             docdt = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdndocdt"), HtmlInputHidden)
@@ -432,7 +432,7 @@ Partial Class PharmacyStore_StoreIssue
                             docno = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitcdocno"), HtmlInputHidden)
                             sucode = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnsucode"), HtmlInputHidden)
                             itnpack = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitnpack"), HtmlInputHidden)
-                            treluse = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdntxcode"), HtmlInputHidden)
+                            txcode = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdntxcode"), HtmlInputHidden)
                             itcpurtype = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitcpurtype"), HtmlInputHidden)
                             itcmrptype = DirectCast(gvStoreitem.Rows(indx).Cells(8).FindControl("hdnitcmrptype"), HtmlInputHidden)
                             drnew(14) = doctype.Value
@@ -442,18 +442,18 @@ Partial Class PharmacyStore_StoreIssue
                             drnew(18) = docno.Value
                             drnew(19) = sucode.Value
                             drnew(20) = itnpack.Value
-                            drnew(21) = treluse.Value
+                            drnew(21) = txcode.Value
                             drnew(22) = itcpurtype.Value
                             drnew(23) = itcmrptype.Value
                             dtitemIssue.Rows.Add(drnew)
                             total = total + Convert.ToDecimal(qt.Text)
                             If hdnratetype.Value = "M" Then
-                                Stramount = Stramount + (Convert.ToDecimal(gvStoreitem.Rows(indx).Cells(10).Text) * (Convert.ToDecimal(qt.Text)))
+                                amount = amount + (Convert.ToDecimal(gvStoreitem.Rows(indx).Cells(10).Text) * (Convert.ToDecimal(qt.Text)))
                             Else
-                                Stramount = Stramount + (Convert.ToDecimal(gvStoreitem.Rows(indx).Cells(11).Text) * Convert.ToDecimal(qt.Text))
+                                amount = amount + (Convert.ToDecimal(gvStoreitem.Rows(indx).Cells(11).Text) * Convert.ToDecimal(qt.Text))
                             End If
 
-                        ElseIf indx = rowwsindex Then
+                        ElseIf indx = rowindex Then
                             Dim findedrows() As DataRow = dtnew.Select
                             For j As Integer = 0 To findedrows.Length - 1
 
@@ -475,25 +475,25 @@ Partial Class PharmacyStore_StoreIssue
         ' the split.
         If dtitemIssue.Rows.Count > 0 Then
             lbltotissue.InnerText = FormatNumber(total, 0)
-            lblamount.InnerText = FormatNumber(Stramount, decimalCount)
+            lblamount.InnerText = FormatNumber(amount, decimalCount)
             gvStoreitem.DataSource = dtitemIssue
             gvStoreitem.DataBind()
         Else
             ' Without a rebuild, totals come from the other rows. The edited row is left out, so a
             ' rejected quantity is never counted.
             For i As Integer = 0 To gvStoreitem.Rows.Count - 1
-                If Not i = rowwsindex Then
+                If Not i = rowindex Then
                     Dim qt As TextBox = DirectCast(gvStoreitem.Rows(i).Cells(8).FindControl("txtrefundqty"), TextBox)
                     total = total + Convert.ToDecimal(qt.Text)
                     If hdnratetype.Value = "M" Then
-                        Stramount = Stramount + (Convert.ToDecimal(gvStoreitem.Rows(i).Cells(10).Text) * Convert.ToDecimal(qt.Text))
+                        amount = amount + (Convert.ToDecimal(gvStoreitem.Rows(i).Cells(10).Text) * Convert.ToDecimal(qt.Text))
                     Else
-                        Stramount = Stramount + (Convert.ToDecimal(gvStoreitem.Rows(i).Cells(11).Text) * Convert.ToDecimal(qt.Text))
+                        amount = amount + (Convert.ToDecimal(gvStoreitem.Rows(i).Cells(11).Text) * Convert.ToDecimal(qt.Text))
                     End If
                 End If
             Next
             lbltotissue.InnerText = FormatNumber(total, 0)
-            lblamount.InnerText = FormatNumber(Stramount, decimalCount)
+            lblamount.InnerText = FormatNumber(amount, decimalCount)
         End If
 
     End Sub
