@@ -20,14 +20,14 @@ Partial Class PharmacyStore_StoreIssue
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        Dim HospitalDto As New HospitalDto
+        Dim HospitalDto As HospitalDto
         Dim hospBll As New HospitalBLL
         Dim criteria As New Criteria
 
         ' If Retrieve returns no rows, HospitalDto is Nothing and the next line throws, so every
         ' request needs a hospital record.
         HospitalDto = hospBll.Retrieve(criteria).ElementAtOrDefault(0)
-        decimalCount = Convert.ToDecimal(HospitalDto.HospitalDecimal)
+        decimalCount = HospitalDto.HospitalDecimal
 
         If Not IsPostBack Then
             ' Set only on first load; the hidden field carries the value through later postbacks.
@@ -62,7 +62,6 @@ Partial Class PharmacyStore_StoreIssue
     ''' gives "2324".
     ''' </summary>
     Private Function GetFinYear() As String
-        Dim ZOPDateTime As DateTime
         Dim refundBll As New OPRefundBLL
         Dim month As Integer
         Dim OPFinyear As String = ""
@@ -76,16 +75,15 @@ Partial Class PharmacyStore_StoreIssue
         If genfunc.ConvertToDate(currentDate, CurrentDateTime, "dd/MM/yyyy") = False Then
             Throw New Exception("Invalid Date Conversion")
         End If
-        ZOPDateTime = CurrentDateTime
         ' The comparisons below treat this value as a month number, 1 to 12.
-        month = CType(refundBll.GetHON_FMONTH(), Integer)
+        month = refundBll.GetHON_FMONTH()
 
         If (month = 1) Then
-            OPFinyear = ZOPDateTime.Year
-        ElseIf (Convert.ToInt32(ZOPDateTime.Month) >= month) Then
-            OPFinyear = ZOPDateTime.ToString("yy") & (Convert.ToInt64(ZOPDateTime.ToString("yy")) + 1).ToString()
+            OPFinyear = CurrentDateTime.Year
+        ElseIf (CurrentDateTime.Month >= month) Then
+            OPFinyear = CurrentDateTime.ToString("yy") & (Convert.ToInt64(CurrentDateTime.ToString("yy")) + 1).ToString()
         Else
-            OPFinyear = (Convert.ToInt64(ZOPDateTime.ToString("yy")) - 1).ToString() & ZOPDateTime.ToString("yy")
+            OPFinyear = (Convert.ToInt64(CurrentDateTime.ToString("yy")) - 1).ToString() & CurrentDateTime.ToString("yy")
         End If
 
         Return OPFinyear
@@ -147,7 +145,6 @@ Partial Class PharmacyStore_StoreIssue
 
                     Dim dtI As DataTable
                     dtI = New PharmacyStoreBLL().getitem(hdnsrslno.Value, dt.Rows(0).Item("ou_code").ToString, Session("StoreCounter"), reqfull)
-                    dtnew = New DataTable
                     dtnew = dtI.Clone
                     ' Keeps only lines that still have a balance owed. The matched rows belong to
                     ' dtI, so they are copied into the clone before binding.
@@ -503,7 +500,7 @@ Partial Class PharmacyStore_StoreIssue
     ''' quantity cells are disabled when the rows bind.
     ''' </summary>
     Protected Sub btnView_ServerClick(sender As Object, e As EventArgs) Handles btnView.ServerClick
-        Dim dt As New DataTable
+        Dim dt As DataTable
         Dim dr As DataRow
         Dim dtitemload, dt1 As New DataTable
         Dim cnt As Integer = 0
