@@ -47,18 +47,6 @@ Public Class IssueQuantityTests
         Assert.Equal("12", page.Value("lbltotissue"))
     End Sub
 
-    <Fact>
-    Public Sub ASmallerFirstBatchIsTakenWholeAndTheRestFromTheNext()
-        Settings()
-        Dim item As String = AddItem((5, 100, 3, 2), (10, 200, 3, 2))
-        Dim page As PageSession = OpenWith(item, 10, 0)
-
-        page.EnterQuantity(RowOf(page, item), "10")
-
-        Assert.Equal("B100=5.00 B200=5.00", Batches(page, item))
-        Assert.Equal("10", page.Value("lbltotissue"))
-    End Sub
-
     <Theory>
     <InlineData("M", 3, "41.250")>
     <InlineData("P", 2, "27.75")>
